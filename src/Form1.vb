@@ -9,10 +9,10 @@ Public Class Form1
     ''' Galleries, not inside it, so the artist list built from the Galleries subfolders never sees
     ''' it.
     ''' </summary>
-    Dim UserGalleryBase As String = My.Settings.UserGallery + "\"
-    Dim UserGallery As String = UserGalleryBase + "Galleries\"
-    Dim tempdirectory As String = UserGalleryBase + "temptest\"
-    Dim ThumbnailDirectory As String = UserGalleryBase + "Thumbnails\"
+    Dim UserGalleryBase As String = My.Settings.UserGallery + "/"
+    Dim UserGallery As String = UserGalleryBase + "Galleries/"
+    Dim tempdirectory As String = UserGalleryBase + "temptest/"
+    Dim ThumbnailDirectory As String = UserGalleryBase + "Thumbnails/"
     Dim theusername As String
 
     Private Sub Form1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
@@ -35,7 +35,7 @@ Public Class Form1
             Dim jsonstring As String
             client.Headers.Add("X-Weasyl-API-Key", My.Settings.XWeasylAPIKey)
             Try
-                jsonstring = client.DownloadString("https://www.weasyl.com/api/submissions/" + LVItem2 + "/view")
+                jsonstring = client.DownloadString(My.Settings.WeasylAPI + "submissions/" + LVItem2 + "/view")
             Catch ex As Exception
                 MessageBox.Show("An error occured: " & ex.ToString())
             End Try
@@ -82,14 +82,14 @@ Public Class Form1
             Dim jsonstring As String
             client.Headers.Add("X-Weasyl-API-Key", My.Settings.XWeasylAPIKey)
             Try
-                jsonstring = client.DownloadString("https://www.weasyl.com/api/submissions/" + LVItem2 + "/view")
+                jsonstring = client.DownloadString(My.Settings.WeasylAPI + "submissions/" + LVItem2 + "/view")
             Catch ex As Exception
                 MessageBox.Show("An error occured: " & ex.ToString())
             End Try
             SDirect = Newtonsoft.Json.JsonConvert.DeserializeObject(Of SubmissionDirect)(jsonstring)
         End Using
 
-        Dim path As String = UserGallery + SDirect.owner.ToString.ToLower + "\" + LVItem2 + IO.Path.GetExtension(SDirect.media.submission(0).url.ToString)
+        Dim path As String = UserGallery + SDirect.owner.ToString.ToLower + "/" + LVItem2 + IO.Path.GetExtension(SDirect.media.submission(0).url.ToString)
         Dim fs As System.IO.FileStream
         fs = New System.IO.FileStream(path, IO.FileMode.Open)
         Dim ImageFromFile As Image = Image.FromStream(fs)
@@ -140,14 +140,14 @@ Public Class Form1
         Using client As New Net.WebClient
             client.Headers.Add("X-Weasyl-API-Key", My.Settings.XWeasylAPIKey)
             Try
-                jsonstring = client.DownloadString("https://www.weasyl.com/api/whoami")
+                jsonstring = client.DownloadString(My.Settings.WeasylAPI + "whoami")
             Catch ex As Exception
                 MessageBox.Show("An error occured: " & ex.ToString())
             End Try
             Dim Uzer As New username
             Uzer = Newtonsoft.Json.JsonConvert.DeserializeObject(Of username)(jsonstring)
             Try
-                jsonstring = client.DownloadString("https://www.weasyl.com/api/useravatar?username=" + Uzer.login.ToString)
+                jsonstring = client.DownloadString(My.Settings.WeasylAPI + "useravatar?username=" + Uzer.login.ToString)
             Catch ex As Exception
                 MessageBox.Show("An error occured: " & ex.ToString())
             End Try
@@ -185,7 +185,7 @@ Public Class Form1
         Dim counter As New Net.WebClient
         counter.Headers.Add("X-Weasyl-API-Key", My.Settings.XWeasylAPIKey)
         Try
-            jsonstring = counter.DownloadString("https://www.weasyl.com/api/messages/summary")
+            jsonstring = counter.DownloadString(My.Settings.WeasylAPI + "messages/summary")
         Catch ex As Exception
             MessageBox.Show("An error occured: " & ex.ToString())
         End Try
@@ -347,7 +347,7 @@ Public Class Form1
             client.Headers.Add("X-Weasyl-API-Key", My.Settings.XWeasylAPIKey)
             Try
                 ' The gallery is fetched 50 works per request. Later pages follow nextid.
-                jsonstring = client.DownloadString("https://www.weasyl.com/api/users/" + ListBox1.SelectedItem.ToString + "/gallery?count=50")
+                jsonstring = client.DownloadString(My.Settings.WeasylAPI + "users/" + ListBox1.SelectedItem.ToString + "/gallery?count=50")
             Catch ex As Exception
                 MessageBox.Show("An error occured: " & ex.ToString())
             End Try
@@ -392,8 +392,8 @@ Public Class Form1
                             ' skipped.
                             If Submission1.submissions(i).subtype.ToString.Equals("visual") Then
                                 Dim theusername As String = Submission1.submissions(i).owner.ToString.ToLower
-                                Dim UserPath As String = UserGallery + theusername + "\"
-                                Dim UserThumbPath As String = ThumbnailDirectory + theusername + "\"
+                                Dim UserPath As String = UserGallery + theusername + "/"
+                                Dim UserThumbPath As String = ThumbnailDirectory + theusername + "/"
                                 Dim thumbnailurl As String = Submission1.submissions(i).media.thumbnail(0).url.ToString
                                 Dim submissionurl As String = Submission1.submissions(i).media.submission(0).url.ToString
                                 Dim submitid As String = Submission1.submissions(i).submitid.ToString
@@ -447,7 +447,7 @@ Public Class Form1
                             LoopMore = False
                         Else
                             Try
-                                jsonstring = client.DownloadString("https://www.weasyl.com/api/users/" + ListBox1.SelectedItem.ToString + "/gallery?count=50&nextid=" + Submission1.nextid.ToString)
+                                jsonstring = client.DownloadString(My.Settings.WeasylAPI + "users/" + ListBox1.SelectedItem.ToString + "/gallery?count=50&nextid=" + Submission1.nextid.ToString)
                             Catch ex As Exception
                                 MessageBox.Show("An error occured: " & ex.ToString())
                             End Try
@@ -498,7 +498,7 @@ Public Class Form1
             Using client As New Net.WebClient
                 client.Headers.Add("X-Weasyl-API-Key", My.Settings.XWeasylAPIKey)
                 Try
-                    jsonstring = client.DownloadString("https://www.weasyl.com/api/submissions/" + Artname + "/view")
+                    jsonstring = client.DownloadString(My.Settings.WeasylAPI + "submissions/" + Artname + "/view")
                 Catch ex As Exception
                     MessageBox.Show("An error occured: " & ex.ToString())
                 End Try
@@ -508,8 +508,8 @@ Public Class Form1
                 Imageextension = IO.Path.GetExtension(imageurl)
                 ThumbnailExtension = IO.Path.GetExtension(thumbnail)
                 theusername = SDirect.owner.ToString.ToLower
-                UserPath = UserGallery + theusername + "\"
-                UserThumbPath = ThumbnailDirectory + theusername + "\"
+                UserPath = UserGallery + theusername + "/"
+                UserThumbPath = ThumbnailDirectory + theusername + "/"
             End Using
 
             Dim myWebClient = New Net.WebClient()
@@ -547,7 +547,7 @@ Public Class Form1
                 Dim jsonstring As String
                 client.Headers.Add("X-Weasyl-API-Key", My.Settings.XWeasylAPIKey)
                 Try
-                    jsonstring = client.DownloadString("https://www.weasyl.com/api/submissions/" + LVItem2 + "/view")
+                    jsonstring = client.DownloadString(My.Settings.WeasylAPI + "submissions/" + LVItem2 + "/view")
                 Catch ex As Exception
                     MessageBox.Show("An error occured: " & ex.ToString())
                 End Try
@@ -578,8 +578,8 @@ Public Class Form1
             If Not IO.Directory.Exists(UserGallery + TextBox1.Text.ToString.ToLower) Then
                 IO.Directory.CreateDirectory(UserGallery + TextBox1.Text.ToString.ToLower)
             End If
-            If Not IO.Directory.Exists(ThumbnailDirectory + TextBox1.Text.ToString.ToLower + "\") Then
-                IO.Directory.CreateDirectory(ThumbnailDirectory + TextBox1.Text.ToString.ToLower + "\")
+            If Not IO.Directory.Exists(ThumbnailDirectory + TextBox1.Text.ToString.ToLower + "/") Then
+                IO.Directory.CreateDirectory(ThumbnailDirectory + TextBox1.Text.ToString.ToLower + "/")
             End If
         End If
         TextBox1.Text = Nothing
@@ -609,10 +609,10 @@ Public Class Form1
         Dim theuser As String = ListBox1.SelectedItem.ToString.ToLower
         ListBox1.Items.Remove(ListBox1.SelectedItem)
 
-        If IO.Directory.Exists(ThumbnailDirectory + theuser + "\") Then
-            Dim files = IO.Directory.GetFiles(ThumbnailDirectory + theuser + "\")
+        If IO.Directory.Exists(ThumbnailDirectory + theuser + "/") Then
+            Dim files = IO.Directory.GetFiles(ThumbnailDirectory + theuser + "/")
             If files.Count > 0 Then
-                Kill(ThumbnailDirectory + theuser + "\*.*")
+                Kill(ThumbnailDirectory + theuser + "/*.*")
             End If
 
             IO.Directory.Delete(ThumbnailDirectory + theuser)
@@ -622,7 +622,7 @@ Public Class Form1
         If IO.Directory.Exists(UserGallery + theuser) Then
             Dim files = IO.Directory.GetFiles(UserGallery + theuser)
             If files.Count > 0 Then
-                Kill(UserGallery + theuser + "\*.*")
+                Kill(UserGallery + theuser + "/*.*")
             End If
 
             IO.Directory.Delete(UserGallery + theuser)
