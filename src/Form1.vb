@@ -515,7 +515,7 @@ Public Class Form1
             Dim myWebClient = New Net.WebClient()
 
             Try
-                myWebClient.DownloadFile(thumbnail, UserThumbPath + Artname + ThumbnailExtension)
+                myWebClient.DownloadFile(thumbnail, UserThumbPath + Artname + Imageextension)
             Catch ex As Exception
                 MessageBox.Show("An error occured: " & ex.ToString())
             End Try
@@ -555,7 +555,7 @@ Public Class Form1
             End Using
             file = UserGallery + SDirect.owner.ToString.ToLower + "/" + LVItem2 + IO.Path.GetExtension(SDirect.media.submission(0).url.ToString)
             Kill(file)
-            file = ThumbnailDirectory + SDirect.owner.ToString.ToLower + "/" + LVItem2 + IO.Path.GetExtension(SDirect.media.thumbnail(0).url.ToString)
+            file = ThumbnailDirectory + SDirect.owner.ToString.ToLower + "/" + LVItem2 + IO.Path.GetExtension(SDirect.media.submission(0).url.ToString)
             Kill(file)
         Next
         getvisuallist()
