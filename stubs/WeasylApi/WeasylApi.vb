@@ -23,11 +23,11 @@ Public Module WeasylApi
 
     Private Sub Serve(ByVal context As HttpListenerContext, ByVal site As JObject)
         Dim request As HttpListenerRequest = context.Request
-        Dim parts As String() = request.Url.AbsolutePath.Trim("/"c).Split("/"c)
+        Dim path As String = request.Url.AbsolutePath.Trim("/"c)
+        Dim parts As String() = path.Split("/"c)
         Dim media As String = "http://" + request.Url.Authority + "/media/"
         Dim key As String = request.Headers("X-Weasyl-API-Key")
         Dim keyuser As JToken = site("users").FirstOrDefault(Function(u) key <> "" AndAlso u.Value(Of String)("apikey") = key)
-        Dim path As String = String.Join("/", parts)
 
         If parts(0) = "media" AndAlso parts.Length = 3 Then
             Picture(context, site, parts(1), parts(2))
