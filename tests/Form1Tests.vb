@@ -49,11 +49,10 @@ Public Class Form1Tests
         Next
     End Sub
 
-    Private Function Started() As Form1
+    Private Sub Started()
         form = New Form1()
         form.Show()
-        Return form
-    End Function
+    End Sub
 
     ' Selects the artist and presses Load.
     Private Sub Load(ByVal artist As String)
