@@ -38,6 +38,7 @@ Public Class Form1
                 jsonstring = client.DownloadString(My.Settings.WeasylAPI + "submissions/" + LVItem2 + "/view")
             Catch ex As Exception
                 MessageBox.Show("An error occured: " & ex.ToString())
+                Exit Sub
             End Try
             SDirect = Newtonsoft.Json.JsonConvert.DeserializeObject(Of SubmissionDirect)(jsonstring)
         End Using
@@ -49,13 +50,14 @@ Public Class Form1
             myWebClient.DownloadFile(SDirect.media.submission(0).url.ToString, thefile)
         Catch ex As Exception
             MessageBox.Show("An error occured: " & ex.ToString())
+            Exit Sub
         End Try
         myWebClient.Dispose()
         Dim fs As System.IO.FileStream
         ' The stream is closed before Kill, because an open FileStream would keep the file from
         ' being deleted.
         fs = New System.IO.FileStream(thefile, IO.FileMode.Open)
-        Dim ImageFromFile As Image = Image.FromStream(fs)
+        Dim ImageFromFile As Image = New Bitmap(Image.FromStream(fs))
         fs.Close()
         PictureBox4.Image = ImageFromFile
         Label5.Text = SDirect.title
@@ -85,6 +87,7 @@ Public Class Form1
                 jsonstring = client.DownloadString(My.Settings.WeasylAPI + "submissions/" + LVItem2 + "/view")
             Catch ex As Exception
                 MessageBox.Show("An error occured: " & ex.ToString())
+                Exit Sub
             End Try
             SDirect = Newtonsoft.Json.JsonConvert.DeserializeObject(Of SubmissionDirect)(jsonstring)
         End Using
@@ -92,7 +95,7 @@ Public Class Form1
         Dim path As String = UserGallery + SDirect.owner.ToString.ToLower + "/" + LVItem2 + IO.Path.GetExtension(SDirect.media.submission(0).url.ToString)
         Dim fs As System.IO.FileStream
         fs = New System.IO.FileStream(path, IO.FileMode.Open)
-        Dim ImageFromFile As Image = Image.FromStream(fs)
+        Dim ImageFromFile As Image = New Bitmap(Image.FromStream(fs))
         fs.Close()
         PictureBox4.Image = ImageFromFile
         Label5.Text = SDirect.title
@@ -143,6 +146,7 @@ Public Class Form1
                 jsonstring = client.DownloadString(My.Settings.WeasylAPI + "whoami")
             Catch ex As Exception
                 MessageBox.Show("An error occured: " & ex.ToString())
+                Exit Sub
             End Try
             Dim Uzer As New username
             Uzer = Newtonsoft.Json.JsonConvert.DeserializeObject(Of username)(jsonstring)
@@ -150,6 +154,7 @@ Public Class Form1
                 jsonstring = client.DownloadString(My.Settings.WeasylAPI + "useravatar?username=" + Uzer.login.ToString)
             Catch ex As Exception
                 MessageBox.Show("An error occured: " & ex.ToString())
+                Exit Sub
             End Try
             Dim avataruserurl As New avatar
             avataruserurl = Newtonsoft.Json.JsonConvert.DeserializeObject(Of avatar)(jsonstring)
@@ -160,10 +165,11 @@ Public Class Form1
                 client.DownloadFile(avataruserurl.avatar.ToString, pngfile)
             Catch ex As Exception
                 MessageBox.Show("An error occured: " & ex.ToString())
+                Exit Sub
             End Try
             Dim fs As System.IO.FileStream
             fs = New System.IO.FileStream(pngfile, IO.FileMode.Open)
-            Dim ImageFromFile As Image = Image.FromStream(fs)
+            Dim ImageFromFile As Image = New Bitmap(Image.FromStream(fs))
             PictureBox6.Image = ImageFromFile
             fs.Close()
             Kill(pngfile)
@@ -188,6 +194,7 @@ Public Class Form1
             jsonstring = counter.DownloadString(My.Settings.WeasylAPI + "messages/summary")
         Catch ex As Exception
             MessageBox.Show("An error occured: " & ex.ToString())
+            Exit Sub
         End Try
         Dim umessages As New messages
         umessages = Newtonsoft.Json.JsonConvert.DeserializeObject(Of messages)(jsonstring)
@@ -350,6 +357,7 @@ Public Class Form1
                 jsonstring = client.DownloadString(My.Settings.WeasylAPI + "users/" + ListBox1.SelectedItem.ToString + "/gallery?count=50")
             Catch ex As Exception
                 MessageBox.Show("An error occured: " & ex.ToString())
+                Exit Sub
             End Try
             Submission1 = Newtonsoft.Json.JsonConvert.DeserializeObject(Of Submission1)(jsonstring)
         End Using
@@ -409,11 +417,12 @@ Public Class Form1
                                             client.DownloadFile(thumbnailurl, UserThumbPath + filename)
                                         Catch ex As Exception
                                             MessageBox.Show("An error occured: " & ex.ToString())
+                                            Continue For
                                         End Try
                                     End If
                                     Dim fs As System.IO.FileStream
                                     fs = New System.IO.FileStream(UserThumbPath + filename, IO.FileMode.Open)
-                                    Dim ImageFromFile As Image = Image.FromStream(fs)
+                                    Dim ImageFromFile As Image = New Bitmap(Image.FromStream(fs))
                                     fs.Close()
                                     ImageList2.Images.Add(ImageFromFile)
                                     ListView2.Items.Add(submitid, ImageList2.Images.Count - 1)
@@ -428,12 +437,13 @@ Public Class Form1
                                         client.DownloadFile(thumbnailurl, tempdirectory + filename)
                                     Catch ex As Exception
                                         MessageBox.Show("An error occured: " & ex.ToString())
+                                        Continue For
                                     End Try
                                     Dim fs As System.IO.FileStream
 
                                     fs = New System.IO.FileStream(tempdirectory + filename, IO.FileMode.Open)
 
-                                    Dim ImageFromFile As Image = Image.FromStream(fs)
+                                    Dim ImageFromFile As Image = New Bitmap(Image.FromStream(fs))
                                     fs.Close()
                                     ImageList1.Images.Add(ImageFromFile)
                                     ListView1.Items.Add(submitid, ImageList1.Images.Count - 1)
@@ -441,8 +451,8 @@ Public Class Form1
                             End If
                         Next
 
-                        ' Paging stops when a page carries no nextid. Otherwise the next page
-                        ' replaces Submission1 and the For loop runs again on it.
+                        ' Paging stops when a page carries no nextid, or when it fails to arrive. Otherwise
+                        ' the next page replaces Submission1 and the For loop runs again on it.
                         If Submission1.nextid Is Nothing Then
                             LoopMore = False
                         Else
@@ -450,6 +460,7 @@ Public Class Form1
                                 jsonstring = client.DownloadString(My.Settings.WeasylAPI + "users/" + ListBox1.SelectedItem.ToString + "/gallery?count=50&nextid=" + Submission1.nextid.ToString)
                             Catch ex As Exception
                                 MessageBox.Show("An error occured: " & ex.ToString())
+                                Exit While
                             End Try
                             Submission1 = Newtonsoft.Json.JsonConvert.DeserializeObject(Of Submission1)(jsonstring)
                         End If
@@ -501,6 +512,7 @@ Public Class Form1
                     jsonstring = client.DownloadString(My.Settings.WeasylAPI + "submissions/" + Artname + "/view")
                 Catch ex As Exception
                     MessageBox.Show("An error occured: " & ex.ToString())
+                    Continue For
                 End Try
                 SDirect = Newtonsoft.Json.JsonConvert.DeserializeObject(Of SubmissionDirect)(jsonstring)
                 imageurl = SDirect.media.submission(0).url.ToString
@@ -550,6 +562,7 @@ Public Class Form1
                     jsonstring = client.DownloadString(My.Settings.WeasylAPI + "submissions/" + LVItem2 + "/view")
                 Catch ex As Exception
                     MessageBox.Show("An error occured: " & ex.ToString())
+                    Continue For
                 End Try
                 SDirect = Newtonsoft.Json.JsonConvert.DeserializeObject(Of SubmissionDirect)(jsonstring)
             End Using
@@ -571,7 +584,7 @@ Public Class Form1
                 intest = True
             End If
         Next
-        If Not intest Then
+        If Not intest AndAlso TextBox1.Text.Trim <> "" Then
             ListBox1.Items.Add(TextBox1.Text.ToString.ToLower)
             ' Both the gallery and thumbnail folders are created, so later downloads into them
             ' have a target.

@@ -8,8 +8,14 @@ Public Class Form1Tests
     Private ReadOnly galleries As String = IO.Path.Combine(folder, "gallery", "Galleries")
     Private ReadOnly thumbnails As String = IO.Path.Combine(folder, "gallery", "Thumbnails")
     Private form As Form1
+    ' What a step ended in, beside its result: the message boxes that it showed (closed here as a
+    ' user presses OK) and the errors that escaped the program's own handlers.
+    Private boxes As Integer
+    Private ReadOnly errors As New List(Of Exception)
+    Private WithEvents closer As New Timer With {.Interval = 100, .Enabled = True}
 
     Public Sub New()
+        AddHandler Application.ThreadException, AddressOf Escaped
         IO.Directory.CreateDirectory(folder)
         IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "site.json"), data)
         Dim free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
@@ -34,8 +40,27 @@ Public Class Form1Tests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        RemoveHandler Application.ThreadException, AddressOf Escaped
+        closer.Dispose()
         If form IsNot Nothing Then form.Dispose()
         IO.Directory.Delete(folder, True)
+    End Sub
+
+    Private Sub Escaped(ByVal sender As Object, ByVal e As Threading.ThreadExceptionEventArgs)
+        errors.Add(e.Exception)
+    End Sub
+
+    ' Mono shows a message box as a form of its own.
+    Private Sub closer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles closer.Tick
+        For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
+            boxes += 1
+            box.Close()
+        Next
+    End Sub
+
+    ' Changes the stand-in's data, as the site changes between two requests.
+    Private Sub SiteChanges(ByVal before As String, ByVal after As String)
+        IO.File.WriteAllText(data, IO.File.ReadAllText(data).Replace(before, after))
     End Sub
 
     ' Puts files into the local gallery before the program starts: a saved work is its full image.
@@ -61,6 +86,7 @@ Public Class Form1Tests
     End Sub
 
     Private Sub DoubleClick(ByVal list As ListView, ByVal submitid As String)
+        list.SelectedItems.Clear()
         list.Items.Cast(Of ListViewItem)().First(Function(item) item.Text = submitid).Selected = True
         GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(list, {EventArgs.Empty})
     End Sub
@@ -86,14 +112,39 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub StartShowsWhyTheSiteOrTheAvatarFailedAndKeepsTheArtists()
+        Saved("bob")
+        Global.WeasylHome.My.MySettings.Default("XWeasylAPIKey") = "revoked"
+        Started()
+        Assert.Equal(1, boxes)
+        Assert.Equal({"bob"}, form.ListBox1.Items.Cast(Of String)().ToArray())
+
+        form.Dispose()
+        Global.WeasylHome.My.MySettings.Default("XWeasylAPIKey") = "alice-0f3c9e21"
+        SiteChanges("""apikey"": ""alice-0f3c9e21"", ""color"": ""#d2691e""", """apikey"": ""alice-0f3c9e21"", ""color"": ""none""")
+        Started()
+        Assert.Equal(2, boxes)
+        Assert.Empty(errors)
+    End Sub
+
+    <Fact>
     Public Sub TheMinuteTimerRefreshesTheCounters()
         Started()
-        IO.File.WriteAllText(data, IO.File.ReadAllText(data).Replace("""comments"": 2, ""journals"": 0, ""notifications"": 5", """comments"": 0, ""journals"": 4, ""notifications"": 5"))
+        SiteChanges("""comments"": 2, ""journals"": 0, ""notifications"": 5", """comments"": 0, ""journals"": 4, ""notifications"": 5")
         form.Timer1.Interval = 50
         Dim until As Date = Now.AddSeconds(10)
         While form.Journals_count.Text <> "4" AndAlso Now < until
             Application.DoEvents()
         End While
+        Assert.Equal({"0", "4"}, {form.Comments_count.Text, form.Journals_count.Text})
+
+        ' The key is revoked: each tick shows the error and the counters stay.
+        SiteChanges("alice-0f3c9e21", "revoked")
+        until = Now.AddSeconds(10)
+        While boxes = 0 AndAlso Now < until
+            Application.DoEvents()
+        End While
+        Assert.NotEqual(0, boxes)
         Assert.Equal({"0", "4"}, {form.Comments_count.Text, form.Journals_count.Text})
     End Sub
 
@@ -144,6 +195,33 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub LoadShowsWhyAGalleryOrAThumbnailFailedAndStopsAtAPageThatFails()
+        Saved("carl")
+        Saved("carol", "3003.jpg")
+        SiteChanges("#191970", "none")
+        SiteChanges("#ff8c00", "none")
+        Started()
+        Load("carl")
+        Assert.Equal(1, boxes)
+        Load("carol")
+        Assert.Equal(3, boxes)
+        Assert.Empty(form.ListView1.Items)
+        Assert.Empty(form.ListView2.Items)
+
+        ' Bob's second page is gone by the time that the first one is listed.
+        Saved("bob")
+        form.ListBox1.Items.Add("bob")
+        AddHandler form.ListView1.Invalidated, Sub()
+                                                   If form.ListView1.Items.Count > 0 Then SiteChanges("""submitid"": 2051,", """submitid"": 2151,")
+                                                   Assert.InRange(form.ListView1.Items.Count, 0, 48)
+                                               End Sub
+        Load("bob")
+        Assert.Equal(4, boxes)
+        Assert.Equal(48, form.ListView1.Items.Count)
+        Assert.False(IO.Directory.Exists(IO.Path.Combine(folder, "gallery", "temptest")))
+    End Sub
+
+    <Fact>
     Public Sub PreviewAWorkNotYetSaved()
         Saved("carol")
         Started()
@@ -153,6 +231,14 @@ Public Class Form1Tests
         Assert.Equal("Dawn over the hills", form.Label5.Text)
         Assert.Equal("Painted at dawn. More at https://example.org/carol", form.RichTextBox1.Text)
         Assert.Empty(IO.Directory.GetFiles(galleries, "*", IO.SearchOption.AllDirectories))
+
+        ' The picture of 3001 fails, then 3003 is gone from the site: each shows the error.
+        SiteChanges("#ff8c00", "none")
+        DoubleClick(form.ListView1, "3001")
+        SiteChanges("""submitid"": 3003,", """submitid"": 3093,")
+        DoubleClick(form.ListView1, "3003")
+        Assert.Equal(2, boxes)
+        Assert.Equal("Dawn over the hills", form.Label5.Text)
     End Sub
 
     <Fact>
@@ -163,6 +249,10 @@ Public Class Form1Tests
         DoubleClick(form.ListView2, "3003")
         Assert.Equal(40, form.PictureBox4.Image.Width)
         Assert.Equal("Night garden", form.Label5.Text)
+
+        SiteChanges("""submitid"": 3003,", """submitid"": 3093,")
+        DoubleClick(form.ListView2, "3003")
+        Assert.Equal(1, boxes)
     End Sub
 
     <Fact>
@@ -181,6 +271,24 @@ Public Class Form1Tests
         Assert.Equal(2, IO.Directory.GetFiles(IO.Path.Combine(thumbnails, "carol")).Length)
         Assert.Equal({"3001", "3003"}, Texts(form.ListView2))
         Assert.Empty(form.ListView1.Items)
+    End Sub
+
+    <Fact>
+    Public Sub SaveOrDeleteAWorkThatTheSiteNoLongerHasShowsTheErrorAndGoesOn()
+        Saved("carol", "3003.jpg")
+        Started()
+        Load("carol")
+        SiteChanges("""submitid"": 3001,", """submitid"": 3091,")
+        form.ListView1.Items(0).Selected = True
+        form.Button4.PerformClick()
+        Assert.Equal(1, boxes)
+        Assert.Equal({"3091"}, Texts(form.ListView1))
+
+        SiteChanges("""submitid"": 3003,", """submitid"": 3093,")
+        form.ListView2.Items(0).Selected = True
+        form.Button5.PerformClick()
+        Assert.Equal(2, boxes)
+        Assert.True(IO.File.Exists(IO.Path.Combine(galleries, "carol", "3003.jpg")))
     End Sub
 
     <Fact>
