@@ -46,8 +46,6 @@ Public Module WeasylApi
             Else
                 Reply(context, New JObject(New JProperty("avatar", media + "avatar/" + user.Value(Of String)("login") + ".png")))
             End If
-        ElseIf parts.Length = 4 AndAlso parts(1) = "users" AndAlso parts(3) = "gallery" AndAlso FindUser(site, parts(2)) Is Nothing Then
-            context.Response.StatusCode = 404
         ElseIf parts.Length = 4 AndAlso parts(1) = "users" AndAlso parts(3) = "gallery" Then
             Dim works As List(Of JToken) = site("submissions").Where(Function(w) String.Equals(w.Value(Of String)("owner"), parts(2), StringComparison.OrdinalIgnoreCase)).ToList()
             Dim count As Integer = Integer.Parse(request.QueryString("count"))
@@ -55,7 +53,7 @@ Public Module WeasylApi
             If request.QueryString("nextid") IsNot Nothing Then
                 start = works.FindIndex(Function(w) w.Value(Of String)("submitid") = request.QueryString("nextid"))
             End If
-            If start < 0 Then
+            If start < 0 OrElse FindUser(site, parts(2)) Is Nothing Then
                 context.Response.StatusCode = 404
                 Return
             End If
