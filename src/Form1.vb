@@ -132,12 +132,12 @@ Public Class Form1
 
         ListView1.SmallImageList = ImageList1
         Dim directories As String() = IO.Directory.GetDirectories(UserGallery)
-        Dim argh2 As String
+        Dim folder As String
         ' Each subfolder of Galleries is one followed artist, so the artist list is rebuilt from
         ' disk on every start.
-        For Each argh2 In directories
-            ListBox1.Items.Add(IO.Path.GetFileName(argh2.ToString))
-        Next argh2
+        For Each folder In directories
+            ListBox1.Items.Add(IO.Path.GetFileName(folder))
+        Next folder
 
         Dim jsonstring As String
         Using client As New Net.WebClient
