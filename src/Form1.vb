@@ -29,13 +29,13 @@ Public Class Form1
     ''' Galleries count as artists, so the loose file never shows up in the list.
     ''' </summary>
     Private Sub listview1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.DoubleClick
-        Dim LVItem2 As String = ListView1.SelectedItems.Item(0).[Text]
+        Dim submitid As String = ListView1.SelectedItems.Item(0).[Text]
         Dim SDirect As New SubmissionDirect
         Using client As New Net.WebClient
             Dim jsonstring As String
             client.Headers.Add("X-Weasyl-API-Key", My.Settings.XWeasylAPIKey)
             Try
-                jsonstring = client.DownloadString(My.Settings.WeasylAPI + "submissions/" + LVItem2 + "/view")
+                jsonstring = client.DownloadString(My.Settings.WeasylAPI + "submissions/" + submitid + "/view")
             Catch ex As Exception
                 MessageBox.Show("An error occured: " & ex.ToString())
                 Exit Sub
@@ -44,7 +44,7 @@ Public Class Form1
         End Using
 
         Dim myWebClient = New Net.WebClient()
-        Dim thefile As String = UserGallery + LVItem2 + IO.Path.GetExtension(SDirect.media.submission(0).url.ToString)
+        Dim thefile As String = UserGallery + submitid + IO.Path.GetExtension(SDirect.media.submission(0).url.ToString)
 
         Try
             myWebClient.DownloadFile(SDirect.media.submission(0).url.ToString, thefile)
@@ -78,13 +78,13 @@ Public Class Form1
     ''' Galleries\&lt;lowercased owner&gt;\&lt;submitid&gt;&lt;extension of the submission url&gt;.
     ''' </summary>
     Private Sub listview2_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView2.DoubleClick
-        Dim LVItem2 As String = ListView2.SelectedItems.Item(0).[Text]
+        Dim submitid As String = ListView2.SelectedItems.Item(0).[Text]
         Dim SDirect As New SubmissionDirect
         Using client As New Net.WebClient
             Dim jsonstring As String
             client.Headers.Add("X-Weasyl-API-Key", My.Settings.XWeasylAPIKey)
             Try
-                jsonstring = client.DownloadString(My.Settings.WeasylAPI + "submissions/" + LVItem2 + "/view")
+                jsonstring = client.DownloadString(My.Settings.WeasylAPI + "submissions/" + submitid + "/view")
             Catch ex As Exception
                 MessageBox.Show("An error occured: " & ex.ToString())
                 Exit Sub
@@ -92,7 +92,7 @@ Public Class Form1
             SDirect = Newtonsoft.Json.JsonConvert.DeserializeObject(Of SubmissionDirect)(jsonstring)
         End Using
 
-        Dim path As String = UserGallery + SDirect.owner.ToString.ToLower + "/" + LVItem2 + IO.Path.GetExtension(SDirect.media.submission(0).url.ToString)
+        Dim path As String = UserGallery + SDirect.owner.ToString.ToLower + "/" + submitid + IO.Path.GetExtension(SDirect.media.submission(0).url.ToString)
         Dim fs As System.IO.FileStream
         fs = New System.IO.FileStream(path, IO.FileMode.Open)
         Dim ImageFromFile As Image = New Bitmap(Image.FromStream(fs))
@@ -495,7 +495,7 @@ Public Class Form1
             Me.Refresh()
             ' The item text is the submitid. Lowercasing leaves it as the same file name that
             ' getvisuallist looks for.
-            Dim Artname As String = ListView1.SelectedItems(i).Text.ToString.ToLower
+            Dim submitid As String = ListView1.SelectedItems(i).Text.ToString.ToLower
             Dim jsonstring As String = ""
             Dim SDirect As New SubmissionDirect
             Dim thumbnail As String
@@ -509,7 +509,7 @@ Public Class Form1
             Using client As New Net.WebClient
                 client.Headers.Add("X-Weasyl-API-Key", My.Settings.XWeasylAPIKey)
                 Try
-                    jsonstring = client.DownloadString(My.Settings.WeasylAPI + "submissions/" + Artname + "/view")
+                    jsonstring = client.DownloadString(My.Settings.WeasylAPI + "submissions/" + submitid + "/view")
                 Catch ex As Exception
                     MessageBox.Show("An error occured: " & ex.ToString())
                     Continue For
@@ -527,13 +527,13 @@ Public Class Form1
             Dim myWebClient = New Net.WebClient()
 
             Try
-                myWebClient.DownloadFile(thumbnail, UserThumbPath + Artname + Imageextension)
+                myWebClient.DownloadFile(thumbnail, UserThumbPath + submitid + Imageextension)
             Catch ex As Exception
                 MessageBox.Show("An error occured: " & ex.ToString())
             End Try
 
             Try
-                myWebClient.DownloadFile(imageurl, UserPath + Artname + Imageextension)
+                myWebClient.DownloadFile(imageurl, UserPath + submitid + Imageextension)
             Catch ex As Exception
                 MessageBox.Show("An error occured: " & ex.ToString())
             End Try
@@ -553,22 +553,22 @@ Public Class Form1
         Pshowloadingscreen()
         For i = 0 To ListView2.SelectedItems.Count - 1
             Me.Refresh()
-            Dim LVItem2 As String = ListView2.SelectedItems(i).Text
+            Dim submitid As String = ListView2.SelectedItems(i).Text
             Dim SDirect As New SubmissionDirect
             Using client As New Net.WebClient
                 Dim jsonstring As String
                 client.Headers.Add("X-Weasyl-API-Key", My.Settings.XWeasylAPIKey)
                 Try
-                    jsonstring = client.DownloadString(My.Settings.WeasylAPI + "submissions/" + LVItem2 + "/view")
+                    jsonstring = client.DownloadString(My.Settings.WeasylAPI + "submissions/" + submitid + "/view")
                 Catch ex As Exception
                     MessageBox.Show("An error occured: " & ex.ToString())
                     Continue For
                 End Try
                 SDirect = Newtonsoft.Json.JsonConvert.DeserializeObject(Of SubmissionDirect)(jsonstring)
             End Using
-            file = UserGallery + SDirect.owner.ToString.ToLower + "/" + LVItem2 + IO.Path.GetExtension(SDirect.media.submission(0).url.ToString)
+            file = UserGallery + SDirect.owner.ToString.ToLower + "/" + submitid + IO.Path.GetExtension(SDirect.media.submission(0).url.ToString)
             Kill(file)
-            file = ThumbnailDirectory + SDirect.owner.ToString.ToLower + "/" + LVItem2 + IO.Path.GetExtension(SDirect.media.submission(0).url.ToString)
+            file = ThumbnailDirectory + SDirect.owner.ToString.ToLower + "/" + submitid + IO.Path.GetExtension(SDirect.media.submission(0).url.ToString)
             Kill(file)
         Next
         getvisuallist()
