@@ -29,7 +29,7 @@ Public Class Form1
     ''' Galleries count as artists, so the loose file never shows up in the list.
     ''' </summary>
     Private Sub listview1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.DoubleClick
-        Dim submitid As String = ListView1.SelectedItems.Item(0).[Text]
+        Dim submitid As String = ListView1.SelectedItems.Item(0).Text
         Dim SDirect As New SubmissionDirect
         Using client As New Net.WebClient
             Dim jsonstring As String
@@ -78,7 +78,7 @@ Public Class Form1
     ''' Galleries\&lt;lowercased owner&gt;\&lt;submitid&gt;&lt;extension of the submission url&gt;.
     ''' </summary>
     Private Sub listview2_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView2.DoubleClick
-        Dim submitid As String = ListView2.SelectedItems.Item(0).[Text]
+        Dim submitid As String = ListView2.SelectedItems.Item(0).Text
         Dim SDirect As New SubmissionDirect
         Using client As New Net.WebClient
             Dim jsonstring As String
