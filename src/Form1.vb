@@ -148,10 +148,10 @@ Public Class Form1
                 MessageBox.Show("An error occured: " & ex.ToString())
                 Exit Sub
             End Try
-            Dim Uzer As New username
-            Uzer = Newtonsoft.Json.JsonConvert.DeserializeObject(Of username)(jsonstring)
+            Dim user As New username
+            user = Newtonsoft.Json.JsonConvert.DeserializeObject(Of username)(jsonstring)
             Try
-                jsonstring = client.DownloadString(My.Settings.WeasylAPI + "useravatar?username=" + Uzer.login.ToString)
+                jsonstring = client.DownloadString(My.Settings.WeasylAPI + "useravatar?username=" + user.login.ToString)
             Catch ex As Exception
                 MessageBox.Show("An error occured: " & ex.ToString())
                 Exit Sub
@@ -173,8 +173,8 @@ Public Class Form1
             PictureBox6.Image = ImageFromFile
             fs.Close()
             Kill(pngfile)
-            Label9.Text = "Hello " + Uzer.login.ToString
-            theusername = Uzer.login.ToString
+            Label9.Text = "Hello " + user.login.ToString
+            theusername = user.login.ToString
             ' Calling tick once fills the counters now. The timer's first tick only fires after
             ' its 60000 ms (one minute) interval.
             tick()
