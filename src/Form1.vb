@@ -30,7 +30,7 @@ Public Class Form1
     ''' </summary>
     Private Sub listview1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.DoubleClick
         Dim submitid As String = ListView1.SelectedItems.Item(0).Text
-        Dim SDirect As New SubmissionDirect
+        Dim SDirect As SubmissionDirect
         Using client As New Net.WebClient
             Dim jsonstring As String
             client.Headers.Add("X-Weasyl-API-Key", My.Settings.XWeasylAPIKey)
@@ -79,7 +79,7 @@ Public Class Form1
     ''' </summary>
     Private Sub listview2_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView2.DoubleClick
         Dim submitid As String = ListView2.SelectedItems.Item(0).Text
-        Dim SDirect As New SubmissionDirect
+        Dim SDirect As SubmissionDirect
         Using client As New Net.WebClient
             Dim jsonstring As String
             client.Headers.Add("X-Weasyl-API-Key", My.Settings.XWeasylAPIKey)
@@ -148,7 +148,7 @@ Public Class Form1
                 MessageBox.Show("An error occured: " & ex.ToString())
                 Exit Sub
             End Try
-            Dim user As New username
+            Dim user As username
             user = Newtonsoft.Json.JsonConvert.DeserializeObject(Of username)(jsonstring)
             Try
                 jsonstring = client.DownloadString(My.Settings.WeasylAPI + "useravatar?username=" + user.login.ToString)
@@ -156,7 +156,7 @@ Public Class Form1
                 MessageBox.Show("An error occured: " & ex.ToString())
                 Exit Sub
             End Try
-            Dim avataruserurl As New avatar
+            Dim avataruserurl As avatar
             avataruserurl = Newtonsoft.Json.JsonConvert.DeserializeObject(Of avatar)(jsonstring)
 
             ' The avatar is only kept on disk long enough to load it, and is deleted right after.
@@ -196,7 +196,7 @@ Public Class Form1
             MessageBox.Show("An error occured: " & ex.ToString())
             Exit Sub
         End Try
-        Dim umessages As New messages
+        Dim umessages As messages
         umessages = Newtonsoft.Json.JsonConvert.DeserializeObject(Of messages)(jsonstring)
 
         If umessages.comments.ToString.Equals("0") Then
@@ -338,7 +338,7 @@ Public Class Form1
     ''' </summary>
     Private Sub getvisuallist()
         Dim jsonstring As String
-        Dim Submission1 As New Submission1
+        Dim Submission1 As Submission1
         Dim LoopMore As Boolean = True
         If Not IO.Directory.Exists(tempdirectory) Then
             IO.Directory.CreateDirectory(tempdirectory)
@@ -497,7 +497,7 @@ Public Class Form1
             ' getvisuallist looks for.
             Dim submitid As String = ListView1.SelectedItems(i).Text.ToString.ToLower
             Dim jsonstring As String = ""
-            Dim SDirect As New SubmissionDirect
+            Dim SDirect As SubmissionDirect
             Dim thumbnail As String
             Dim imageurl As String
             Dim Imageextension As String
@@ -554,7 +554,7 @@ Public Class Form1
         For i = 0 To ListView2.SelectedItems.Count - 1
             Me.Refresh()
             Dim submitid As String = ListView2.SelectedItems(i).Text
-            Dim SDirect As New SubmissionDirect
+            Dim SDirect As SubmissionDirect
             Using client As New Net.WebClient
                 Dim jsonstring As String
                 client.Headers.Add("X-Weasyl-API-Key", My.Settings.XWeasylAPIKey)
