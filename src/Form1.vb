@@ -406,7 +406,6 @@ Public Class Form1
                                 Dim submissionurl As String = Submission1.submissions(i).media.submission(0).url.ToString
                                 Dim submitid As String = Submission1.submissions(i).submitid.ToString
                                 Dim filename As String = submitid + IO.Path.GetExtension(submissionurl)
-                                Dim thumbnailfile As String = submitid + IO.Path.GetExtension(thumbnailurl)
 
                                 ' A full image on disk means the work is in the local gallery. Its
                                 ' thumbnail is cached in Thumbnails under the same file name as
@@ -501,7 +500,6 @@ Public Class Form1
             Dim thumbnail As String
             Dim imageurl As String
             Dim Imageextension As String
-            Dim ThumbnailExtension As String
             Dim theusername As String
             Dim UserPath As String
             Dim UserThumbPath As String
@@ -518,7 +516,6 @@ Public Class Form1
                 imageurl = SDirect.media.submission(0).url.ToString
                 thumbnail = SDirect.media.thumbnail(0).url.ToString
                 Imageextension = IO.Path.GetExtension(imageurl)
-                ThumbnailExtension = IO.Path.GetExtension(thumbnail)
                 theusername = SDirect.owner.ToString.ToLower
                 UserPath = UserGallery + theusername + "/"
                 UserThumbPath = ThumbnailDirectory + theusername + "/"
